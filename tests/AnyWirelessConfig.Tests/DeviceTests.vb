@@ -28,9 +28,7 @@ Public Class DeviceTests
             Main.BtnUpload.PerformClick()
             Assert.Equal({"Space", "Enter", "1", "3", ""}, GridRow(Main, 0))
 
-            Main.CheckBox_AutoRead.Checked = False
-            File.WriteAllBytes(DeviceFile, DeviceImage())
-            Assert.True(WaitFor(Function() Main.Button_Save.Enabled))
+            PlugInWithoutRead(Main)
             Assert.Equal("Space", GridRow(Main, 0)(0))
 
             Answer("本体から読み込み", DialogResult.Yes)
@@ -67,9 +65,7 @@ Public Class DeviceTests
     Public Sub UnpluggingResetsStatusSaveAndVersion()
         Dim Main As FrmMain = ShowMain(Nothing)
         Try
-            Main.CheckBox_AutoRead.Checked = False
-            File.WriteAllBytes(DeviceFile, DeviceImage())
-            Assert.True(WaitFor(Function() Main.Button_Save.Enabled))
+            PlugInWithoutRead(Main)
 
             File.Delete(DeviceFile)
             Assert.True(WaitFor(Function() Main.UsbconnectedState.Text = "未接続"))
@@ -85,9 +81,7 @@ Public Class DeviceTests
     Public Sub ClosingDisconnectsButExitAnsweredNoStaysOpen()
         Dim Main As FrmMain = ShowMain(Nothing)
         Try
-            Main.CheckBox_AutoRead.Checked = False
-            File.WriteAllBytes(DeviceFile, DeviceImage())
-            Assert.True(WaitFor(Function() Main.Button_Save.Enabled))
+            PlugInWithoutRead(Main)
 
             Answer("終了", DialogResult.No)
             Main.BtnClose.PerformClick()
@@ -103,12 +97,10 @@ Public Class DeviceTests
     Public Sub TestToolsAppearAfterTenClicksEachWay()
         Dim Main As FrmMain = ShowMain(Nothing)
         Try
-            Main.CheckBox_AutoRead.Checked = False
             For i As Integer = 1 To 10
                 Raise(Main.UsbconnectedState, "OnClick", EventArgs.Empty)
             Next
-            File.WriteAllBytes(DeviceFile, DeviceImage())
-            Assert.True(WaitFor(Function() Main.UsbconnectedState.Text = "接続済"))
+            PlugInWithoutRead(Main)
             For i As Integer = 1 To 9
                 Raise(Main.UsbconnectedState, "OnClick", EventArgs.Empty)
             Next

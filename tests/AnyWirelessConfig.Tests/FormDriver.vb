@@ -39,6 +39,15 @@ Module FormDriver
         Return Image
     End Function
 
+    ''' <summary>
+    ''' Plugs the device in with 自動読み込み unchecked and waits until the form has seen it.
+    ''' </summary>
+    Friend Sub PlugInWithoutRead(ByVal main As FrmMain)
+        main.CheckBox_AutoRead.Checked = False
+        File.WriteAllBytes(DeviceFile, DeviceImage())
+        Assert.True(WaitFor(Function() main.Button_Save.Enabled))
+    End Sub
+
     Friend Sub Pump(ByVal ms As Integer)
         Dim Until As Date = Now.AddMilliseconds(ms)
 
