@@ -1682,9 +1682,11 @@ Public Class FrmMain
         If RadioBtnIsKeys.Checked Then
             ' Combo positions are turned into code-table indices through their text. Choosing
             ' "Enter" stores 10, the first match in KeyValStr.
-            KeyVal(g_RowIndex, g_ColumnIndex) = ComboBoxIndexToKeyIndex(ComboBoxKeys.SelectedIndex, KeyValStr, ComboBoxKeys)
-            KeyControl(g_RowIndex, g_ColumnIndex) = ComboBoxIndexToKeyIndex(ComboBoxKeyControl.SelectedIndex, KeyControlStr, ComboBoxKeyControl)
-        Else
+            ' A combo with no selection, such as the key of "Alt + F", leaves its part of the cell
+            ' as it is.
+            If ComboBoxKeys.SelectedIndex >= 0 Then KeyVal(g_RowIndex, g_ColumnIndex) = ComboBoxIndexToKeyIndex(ComboBoxKeys.SelectedIndex, KeyValStr, ComboBoxKeys)
+            If ComboBoxKeyControl.SelectedIndex >= 0 Then KeyControl(g_RowIndex, g_ColumnIndex) = ComboBoxIndexToKeyIndex(ComboBoxKeyControl.SelectedIndex, KeyControlStr, ComboBoxKeyControl)
+        ElseIf ComboBoxMouseClick.SelectedIndex >= 0 Then
             KeyVal(g_RowIndex, g_ColumnIndex) = ComboBoxIndexToKeyIndex(ComboBoxMouseClick.SelectedIndex, MouseClickStr, ComboBoxMouseClick)
             KeyControl(g_RowIndex, g_ColumnIndex) = Control_Mouse
         End If

@@ -61,6 +61,23 @@ Public Class MainWindowTests
             PickCell(Main, 0, 1)
             PickCell(Main, 2, 3)
             Assert.Equal("↓（下マウス移動）", Main.ComboBoxMouseClick.Text)
+
+            ' A value that its combo does not list stays in the cell.
+            PickCell(Main, 4, 2)
+            Main.RadioBtnIsKeys.PerformClick()
+            Assert.Equal("Alt + F", GridRow(Main, 4)(1))
+            Choose(Main.ComboBoxKeyControl, "Ctrl")
+            Assert.Equal("Ctrl + F", GridRow(Main, 4)(1))
+
+            Dim Image() As Byte = DeviceImage()
+            Image(4) = 5 : Image(9) = 3
+            File.WriteAllBytes(DeviceFile, Image)
+            Assert.True(WaitFor(Function() Main.StatusLB2.Text = "本体から読み込み完了。"))
+            PickCell(Main, 0, 5)
+            Main.RadioBtnMouseClicks.PerformClick()
+            Assert.Equal("左ドラッグ", GridRow(Main, 0)(4))
+            Choose(Main.ComboBoxMouseClick, "右クリック")
+            Assert.Equal("右クリック", GridRow(Main, 0)(4))
         Finally
             Main.Close()
         End Try
