@@ -92,7 +92,7 @@ Public Class FrmMain
                                     "Esc", "CapsLock", "ScrollLock", "Pause", "Num lock", "Space",
                                     "!", """", "#", "$", "%", "&", "'", "(", ")", "*", "+", ",", "-", ".", "/",
                                     "0", "1", "2", "3", "4", "5", "6", "7", "8", "9", ":", ";", "<", "=", ">", "?", "@",
-                                    "A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "", "M", "N", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z",
+                                    "A", "B", "C", "D", "E", "F", "G", "H", "I", "J", "K", "L", "M", "N", "O", "P", "Q", "R", "S", "T", "U", "V", "W", "X", "Y", "Z",
                                     "[", "\", "]", "^", "-", "`",
                                     "a", "b", "c", "d", "e", "f", "g", "h", "i", "j", "k", "l", "m", "n", "o", "p", "q", "r", "s", "t", "u", "v", "w", "x", "y", "z",
                                     "{", "|", "}", "~",
@@ -1217,7 +1217,8 @@ Public Class FrmMain
 
     ''' <summary>
     ''' Sends one block as report 0: 0xFE, len, cmd, len payload bytes, then a checksum. pbuf must
-    ''' hold at least len bytes. It always returns True, whether or not the device answered.
+    ''' hold at least len bytes. It returns False when the driver could not send it, and True
+    ''' otherwise, whether or not the device answered.
     ''' </summary>
     Private Function WriteParameter(ByVal cmd As Byte, ByVal pbuf As Byte(), ByVal len As Byte) As Boolean
         Dim i As Integer, chksum As Integer, msg As String
@@ -1243,7 +1244,7 @@ Public Class FrmMain
         BufferOut(len + 4) = CByte(chksum)       'ChkSum
 
         BufRxLen = 0
-        hidWriteEx(VendorID, ProductID, BufferOut(0))
+        WriteParameter = hidWriteEx(VendorID, ProductID, BufferOut(0))
 
         For i = 0 To len + 4
             msg += String.Format("{0:X2} ", BufferOut(i))
@@ -1252,8 +1253,6 @@ Public Class FrmMain
         WriteMessage(msg, True)
         Application.DoEvents()
         System.Threading.Thread.Sleep(100)
-
-        WriteParameter = True
 
     End Function
 
@@ -1305,7 +1304,9 @@ Public Class FrmMain
                         pBuf(i) = mKeybdCfgBuf(j + i)
                     Next i
 
-                    WriteParameter(SYS_CMD_KEYCFG + idx, pBuf, Rest)
+                    If WriteParameter(SYS_CMD_KEYCFG + idx, pBuf, Rest) = False Then
+                        DevNotReadyCounter += 1
+                    End If
 
                     ToolStripProgressBar1.Value = ToolStripProgressBar1.Value + 30
 

@@ -130,14 +130,19 @@ Public Module DriverLib
     End Function
 
     ''' <summary>
-    ''' Sends the 65-byte output report that starts at pData to the device.
+    ''' Sends the 65-byte output report that starts at pData to the device. Returns False when the
+    ''' device is not plugged in or is unplugged while it writes.
     ''' </summary>
     Public Function hidWriteEx(ByVal pVendorID As Integer, ByVal pProductID As Integer, ByRef pData As Byte) As Boolean
         Dim Report(REPORT_SIZE - 1) As Byte
 
         If hidGetHandle(pVendorID, pProductID) = 0 Then Return False
         Unsafe.CopyBlock(Report(0), pData, REPORT_SIZE)
-        DeviceReceive(Report)
+        Try
+            DeviceReceive(Report)
+        Catch ex As IOException
+            Return False
+        End Try
         Return True
     End Function
 
