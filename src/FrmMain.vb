@@ -114,7 +114,7 @@ Public Class FrmMain
     ''' The grid and its default values are built before the first DisplayCurrentKeySetting, which
     ''' reads KeyControl and KeyVal at the current row and column.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
 
         g_ColumnIndex = 0
@@ -902,7 +902,7 @@ Public Class FrmMain
     'End of WriteMessage
     '***************************************************************************
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         DisconnectFromHID()
 
@@ -1076,7 +1076,7 @@ Public Class FrmMain
     ''' False if the frame does not start with 0xFE or the command is not in the 0x10 group. For
     ''' example, cmd 0x11 with length 44 fills bytes 60 to 103.
     ''' </summary>
-    Private Function UpdataParameter() As Boolean
+    Private Function UpdateParameter() As Boolean
         Dim len, i As Integer
         Dim ErrorDetect As Boolean = False
 
@@ -1094,7 +1094,7 @@ Public Class FrmMain
             ErrorDetect = False
         End If
 
-        UpdataParameter = ErrorDetect
+        UpdateParameter = ErrorDetect
 
     End Function
 
@@ -1151,7 +1151,7 @@ Public Class FrmMain
 
                 Next
                 WriteMessage(msg, True)
-                ReadParameter = UpdataParameter()
+                ReadParameter = UpdateParameter()
 
             End If
 
@@ -1339,7 +1339,7 @@ Public Class FrmMain
 
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUpload.Click
+    Private Sub BtnUpload_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnUpload.Click
 
         If MessageBox.Show("本体からスイッチ出力設定を読み込みますか？", "本体から読み込み", MessageBoxButtons.YesNoCancel) = Windows.Forms.DialogResult.Yes Then
 

@@ -25,8 +25,8 @@ Module ModuleIni
     ''' <summary>
     ''' Returns nonzero on success and zero on failure.
     ''' </summary>
-    Public Function WriteIni(ByVal section As String, ByVal key As String, lpDefault As String, Optional ByVal iniFilePath As String = "") As Long
-        WriteIni = WritePrivateProfileString(section, key, lpDefault, iniFilePath)
+    Public Function WriteIni(ByVal section As String, ByVal key As String, lpString As String, Optional ByVal iniFilePath As String = "") As Long
+        WriteIni = WritePrivateProfileString(section, key, lpString, iniFilePath)
     End Function
 
     Public Function Boo_DirExist(ByVal Str_Path As String) As Boolean
