@@ -66,8 +66,8 @@ Public Class FrmMain
     ''' Declared as 0..9 by 0..5, but only rows 0 to 8 and switch columns 0 to 4 are used. Rows 0 to
     ''' 3 are modes 1 to 4, and rows 4 to 8 are mode 5 with 1 to 5 clicks.
     ''' </summary>
-    Dim KeyControl(MouseClick_DownMove - 1, 5) As Integer
-    Dim KeyVal(MouseClick_DownMove - 1, 5) As Integer
+    Dim KeyControl(9, 5) As Integer
+    Dim KeyVal(9, 5) As Integer
     ''' <summary>
     ''' The index is the control code stored on the device. Its order (Win = 3, Alt = 4) differs
     ''' from ComboBoxKeyControl, so conversion always goes through the text. A control code of 5 is
@@ -311,38 +311,38 @@ Public Class FrmMain
             KeyVal(4, 0) = 11      '←（左矢印）
             ' Control 5 is a mouse action, so the KeyVal beside it indexes MouseClickStr, not
             ' KeyValStr.
-            KeyControl(4, 1) = 5
-            KeyVal(4, 1) = 9       '↑（上マウス移動）
+            KeyControl(4, 1) = Control_Mouse
+            KeyVal(4, 1) = MouseClick_UpMove '↑（上マウス移動）
             KeyVal(4, 2) = 48      '0
             KeyVal(4, 3) = 53      '5
             KeyVal(4, 4) = 00      ' -
 
             KeyVal(5, 0) = 7       '→（右矢印）
-            KeyControl(5, 1) = 5
-            KeyVal(5, 1) = 10      '↓（下マウス移動）
+            KeyControl(5, 1) = Control_Mouse
+            KeyVal(5, 1) = MouseClick_DownMove '↓（下マウス移動）
             KeyVal(5, 2) = 49      '1
             KeyVal(5, 3) = 54      '6
             KeyVal(5, 4) = 00      ' -
 
             KeyVal(6, 0) = &H1B    'Esc   
-            KeyControl(6, 1) = 5
-            KeyVal(6, 1) = 7       '←（左マウス移動）
+            KeyControl(6, 1) = Control_Mouse
+            KeyVal(6, 1) = MouseClick_LeftMove '←（左マウス移動）
             KeyVal(6, 2) = 50      '2
             KeyVal(6, 3) = 55      '7
             KeyVal(6, 4) = 00      ' -
 
             ' Control 1 with key 0x13 (index 19) shows as Shift + F5.
-            KeyControl(7, 0) = 1
+            KeyControl(7, 0) = Control_Shift
             KeyVal(7, 0) = &H13    'F5  
-            KeyControl(7, 1) = 5
-            KeyVal(7, 1) = 8       '→（右マウス移動）
+            KeyControl(7, 1) = Control_Mouse
+            KeyVal(7, 1) = MouseClick_RightMove '→（右マウス移動）
             KeyVal(7, 2) = 51      ' 3
             KeyVal(7, 3) = 56      '8
             KeyVal(7, 4) = 00      ' -
 
             KeyVal(8, 0) = &H13    'F5 
-            KeyControl(8, 1) = 5
-            KeyVal(8, 1) = &H1     '左クリック
+            KeyControl(8, 1) = Control_Mouse
+            KeyVal(8, 1) = MouseClick_LeftClick '左クリック
             KeyVal(8, 2) = 52      '4
             KeyVal(8, 3) = 57      '9
             KeyVal(8, 4) = 00      ' -
@@ -373,7 +373,7 @@ Public Class FrmMain
             KeyVal(3, 4) = 47      '/
 
             KeyControl(4, 0) = Control_Mouse
-            KeyVal(4, 0) = 1       '左クリック
+            KeyVal(4, 0) = MouseClick_LeftClick '左クリック
             KeyControl(4, 1) = Control_Alt        '
             KeyVal(4, 1) = 70      'F
             KeyVal(4, 2) = 00      '-
@@ -381,7 +381,7 @@ Public Class FrmMain
             KeyVal(4, 4) = 00      '-
 
             KeyVal(5, 0) = &HB     '←（左矢印）
-            KeyControl(5, 1) = 4
+            KeyControl(5, 1) = Control_Alt
             KeyVal(5, 1) = 71      'G
             KeyVal(5, 2) = 00      '-
             KeyVal(5, 3) = 00      '-
@@ -389,21 +389,21 @@ Public Class FrmMain
 
 
             KeyVal(6, 0) = &H7     '→（右矢印）
-            KeyControl(6, 1) = 4
+            KeyControl(6, 1) = Control_Alt
             KeyVal(6, 1) = &H18    'F10
             KeyVal(6, 2) = 00      '-
             KeyVal(6, 3) = 00      '-
             KeyVal(6, 4) = 00      '-
 
             KeyVal(7, 0) = &HE     '↑（上矢印）
-            KeyControl(7, 1) = 4
+            KeyControl(7, 1) = Control_Alt
             KeyVal(7, 1) = &H19    'F11
             KeyVal(7, 2) = 00      '-
             KeyVal(7, 3) = 00      '-
             KeyVal(7, 4) = 00      '-
 
             KeyVal(8, 0) = &HC     '↓（下矢印）
-            KeyControl(8, 1) = 4
+            KeyControl(8, 1) = Control_Alt
             KeyVal(8, 1) = &H1A    'F12
             KeyVal(8, 2) = 00      '-
             KeyVal(8, 3) = 00      '-
@@ -468,7 +468,7 @@ Public Class FrmMain
 
             'From 4 to 8 ,  Mode5
             KeyControl(4, 0) = Control_Mouse
-            KeyVal(4, 0) = 1       '左クリック
+            KeyVal(4, 0) = MouseClick_LeftClick '左クリック
             KeyControl(4, 1) = Control_Alt        '
             KeyVal(4, 1) = 70      'F
             KeyVal(4, 2) = 00      '-
@@ -476,7 +476,7 @@ Public Class FrmMain
             KeyVal(4, 4) = 00      '-
 
             KeyVal(5, 0) = &HB     '←（左矢印）
-            KeyControl(5, 1) = 4
+            KeyControl(5, 1) = Control_Alt
             KeyVal(5, 1) = 71      'G
             KeyVal(5, 2) = 00      '-
             KeyVal(5, 3) = 00      '-
@@ -484,21 +484,21 @@ Public Class FrmMain
 
 
             KeyVal(6, 0) = &H7     '→（右矢印）
-            KeyControl(6, 1) = 4
+            KeyControl(6, 1) = Control_Alt
             KeyVal(6, 1) = &H18    'F10
             KeyVal(6, 2) = 00      '-
             KeyVal(6, 3) = 00      '-
             KeyVal(6, 4) = 00      '-
 
             KeyVal(7, 0) = &HE     '↑（上矢印）
-            KeyControl(7, 1) = 4
+            KeyControl(7, 1) = Control_Alt
             KeyVal(7, 1) = &H19    'F11
             KeyVal(7, 2) = 00      '-
             KeyVal(7, 3) = 00      '-
             KeyVal(7, 4) = 00      '-
 
             KeyVal(8, 0) = &HC     '↓（下矢印）
-            KeyControl(8, 1) = 4
+            KeyControl(8, 1) = Control_Alt
             KeyVal(8, 1) = &H1A    'F12
             KeyVal(8, 2) = 00      '-
             KeyVal(8, 3) = 00      '-
@@ -534,37 +534,37 @@ Public Class FrmMain
             KeyVal(3, 4) = &HD     'Enter
 
             KeyVal(4, 0) = 11      '←（左矢印）
-            KeyControl(4, 1) = 5
-            KeyVal(4, 1) = 9       '↑（上マウス移動）
+            KeyControl(4, 1) = Control_Mouse
+            KeyVal(4, 1) = MouseClick_UpMove '↑（上マウス移動）
             KeyVal(4, 2) = 48      '0
             KeyVal(4, 3) = 53      '5
             KeyVal(4, 4) = 00      ' -
 
             KeyVal(5, 0) = 7       '→（右矢印）
-            KeyControl(5, 1) = 5
-            KeyVal(5, 1) = 10      '↓（下マウス移動）
+            KeyControl(5, 1) = Control_Mouse
+            KeyVal(5, 1) = MouseClick_DownMove '↓（下マウス移動）
             KeyVal(5, 2) = 49      '1
             KeyVal(5, 3) = 54      '6
             KeyVal(5, 4) = 00      ' -
 
             KeyVal(6, 0) = &H1B    'Esc   
-            KeyControl(6, 1) = 5
-            KeyVal(6, 1) = 7       '←（左マウス移動）
+            KeyControl(6, 1) = Control_Mouse
+            KeyVal(6, 1) = MouseClick_LeftMove '←（左マウス移動）
             KeyVal(6, 2) = 50      '2
             KeyVal(6, 3) = 55      '7
             KeyVal(6, 4) = 00      ' -
 
-            KeyControl(7, 0) = 1
+            KeyControl(7, 0) = Control_Shift
             KeyVal(7, 0) = &H13    'F5  
-            KeyControl(7, 1) = 5
-            KeyVal(7, 1) = 8       '→（右マウス移動）
+            KeyControl(7, 1) = Control_Mouse
+            KeyVal(7, 1) = MouseClick_RightMove '→（右マウス移動）
             KeyVal(7, 2) = 51      ' 3
             KeyVal(7, 3) = 56      '8
             KeyVal(7, 4) = 00      ' -
 
             KeyVal(8, 0) = &H13    'F5 
-            KeyControl(8, 1) = 5
-            KeyVal(8, 1) = &H1     '左クリック
+            KeyControl(8, 1) = Control_Mouse
+            KeyVal(8, 1) = MouseClick_LeftClick '左クリック
             KeyVal(8, 2) = 52      '4
             KeyVal(8, 3) = 57      '9
             KeyVal(8, 4) = 00      ' -
@@ -727,8 +727,8 @@ Public Class FrmMain
             ' 2 to 5 stay as keys from the reset at the top.
             For i = 0 To 1
                 For j = 0 To 4
-                    KeyControl(0, j) = 5
-                    KeyControl(1, j) = 5
+                    KeyControl(0, j) = Control_Mouse
+                    KeyControl(1, j) = Control_Mouse
                 Next j
             Next i
             KeyVal(0, 0) = 0
@@ -782,7 +782,7 @@ Public Class FrmMain
             For i = 0 To 8
                 For j = 0 To 4
                     If RadioBtnMouseClicks.Checked Then
-                        KeyControl(i, j) = 5               ' Control_Mouse
+                        KeyControl(i, j) = Control_Mouse
                     End If
                 Next j
             Next i
@@ -810,8 +810,8 @@ Public Class FrmMain
             For j = 0 To 4
                 ' KeyVal here must be 0 to 143 and KeyControl 0 to 4, which are the bounds of
                 ' KeyValStr and KeyControlStr.
-                If KeyControl(i, j) < 5 Then
-                    If KeyControl(i, j) = 0 Then
+                If KeyControl(i, j) < Control_Mouse Then
+                    If KeyControl(i, j) = Control_None Then
                         'no control keys
                         DataGridView1.Rows(i).Cells(j + 1).Value = KeyValStr(KeyVal(i, j))
                     Else
@@ -1623,7 +1623,7 @@ Public Class FrmMain
             Label_ModeSw.Text = "Mode: " + i.ToString + ", SW: " + (g_ColumnIndex + 1).ToString
         End If
 
-        If (KeyControl(g_RowIndex, g_ColumnIndex) < 5) Then
+        If (KeyControl(g_RowIndex, g_ColumnIndex) < Control_Mouse) Then
 
             RadioBtnMouseClicks.Checked = False
             RadioBtnIsKeys.Checked = True
