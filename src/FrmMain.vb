@@ -915,9 +915,8 @@ Public Class FrmMain
     '         
     '***************************************************************************
     Public Sub OnPlugged(ByVal pHandle As Integer)
-        Dim vName, pName As String
+        Dim vName As String
         vName = "00000000000000000000"
-        pName = "00000000000000000000"
 
         ' Only the device with this vendor and product ID changes the display. Other HID devices
         ' are ignored.
@@ -1003,7 +1002,7 @@ Public Class FrmMain
         pHandle = hidGetHandle(VendorID, ProductID)
 
         ' Turns read notification back on for this device. OnRead fills BufRx only while it is on.
-        hidSetReadNotify(hidGetHandle(VendorID, ProductID), True)
+        hidSetReadNotify(pHandle, True)
 
         'If your device required periodically monitoring, you can call the function here 
 
@@ -1078,7 +1077,6 @@ Public Class FrmMain
     ''' </summary>
     Private Function UpdateParameter() As Boolean
         Dim len, i As Integer
-        Dim ErrorDetect As Boolean = False
 
 
         If BufRx(0) = &HFE And (BufRx(2) And &HF0) = SYS_CMD_KEYCFG Then
@@ -1089,12 +1087,10 @@ Public Class FrmMain
             For len = 0 To BufRx(1) - 1
                 mKeybdCfgBuf(i + len) = BufRx(3 + len)
             Next len
-            ErrorDetect = True
+            UpdateParameter = True
         Else
-            ErrorDetect = False
+            UpdateParameter = False
         End If
-
-        UpdateParameter = ErrorDetect
 
     End Function
 
@@ -1227,7 +1223,7 @@ Public Class FrmMain
 
         BufferOut(0) = &H0             'The first byte is the report number
         BufferOut(1) = &HFE            'Start code
-        BufferOut(2) = CByte(len)            'Len
+        BufferOut(2) = len             'Len
         BufferOut(3) = cmd             'Cmd = Write KeybdCfg
 
         For i = 0 To len - 1
@@ -1375,17 +1371,13 @@ Public Class FrmMain
     ''' mKeybdCfgBuf. It always returns True.
     ''' </summary>
     Private Function UpdateConfig() As Boolean
-        Dim sts As Boolean = True
 
         ContinuousKeyDelay = HScrollBar1.Value
         M5KeyInputTime = HScrollBar2.Value
 
+        ConfigToBytes()
 
-        If sts = True Then
-            ConfigToBytes()
-        End If
-
-        UpdateConfig = sts
+        UpdateConfig = True
 
     End Function
 
@@ -1448,13 +1440,13 @@ Public Class FrmMain
         U16Bit.d0 = mKeybdCfgBuf(idx)
         idx += 1
         U16Bit.d1 = mKeybdCfgBuf(idx)
-        M5KeyInputTime = U16Bit.Value               ' FIXED
+        M5KeyInputTime = U16Bit.Value
         idx += 1
 
         U16Bit.d0 = mKeybdCfgBuf(idx)
         idx += 1
         U16Bit.d1 = mKeybdCfgBuf(idx)
-        LongKeyStartDelay = U16Bit.Value               ' FIXED
+        LongKeyStartDelay = U16Bit.Value
         idx += 1
 
         ' Bytes 96 to 99 are only shown. ConfigToBytes writes them back unchanged.
@@ -1611,14 +1603,13 @@ Public Class FrmMain
     End Sub
 
     Private Sub DisplayCurrentKeySetting()
-        Dim i As Integer, tmp As Integer
+        Dim i As Integer
 
         i = g_RowIndex + 1
 
         ' Rows 4 to 8 are mode 5. Row 6 gives i = 7 and shows "3 Clicks".
         If i >= 5 Then
-            tmp = i - 4
-            Label_ModeSw.Text = "Mode: 5 " + " " + tmp.ToString + " Clicks, SW: " + (g_ColumnIndex + 1).ToString
+            Label_ModeSw.Text = "Mode: 5 " + " " + (i - 4).ToString + " Clicks, SW: " + (g_ColumnIndex + 1).ToString
         Else
             Label_ModeSw.Text = "Mode: " + i.ToString + ", SW: " + (g_ColumnIndex + 1).ToString
         End If
@@ -1752,13 +1743,8 @@ Public Class FrmMain
     ''' Returns the combo position whose text equals StrList(Value), or -1 if the combo does not
     ''' list that text. Value must be within StrList.
     ''' </summary>
-    Private Function KeyIndexToComboBoxIndex(ByVal Value As Integer, ByVal StrList() As String, ByVal ComboBox As ComboBox)
-        Dim ChangeIndex As String = ""
-        Dim KeyIndex As Integer = 0
-
-        ChangeIndex = StrList(Value)
-        KeyIndex = ComboBox.Items.IndexOf(ChangeIndex)
-        Return KeyIndex
+    Private Function KeyIndexToComboBoxIndex(ByVal Value As Integer, ByVal StrList() As String, ByVal ComboBox As ComboBox) As Integer
+        Return ComboBox.Items.IndexOf(StrList(Value))
     End Function
 
 
@@ -1766,12 +1752,10 @@ Public Class FrmMain
     ''' Returns the StrList index whose text equals the chosen combo item, or 0 if there is none.
     ''' Index must be a valid position in the combo's Items.
     ''' </summary>
-    Private Function ComboBoxIndexToKeyIndex(ByVal Index As Integer, ByVal StrList() As String, ByVal ComboBox As ComboBox)
+    Private Function ComboBoxIndexToKeyIndex(ByVal Index As Integer, ByVal StrList() As String, ByVal ComboBox As ComboBox) As Integer
         Dim i As Integer
-        Dim ChangeKeyValStr As String = ""
+        Dim ChangeKeyValStr As String = ComboBox.Items(Index)
         Dim KeyIndex As Integer = 0
-
-        ChangeKeyValStr = ComboBox.Items(Index)
 
         ' The first match wins, so duplicate texts always map to the lower index.
         For i = 0 To StrList.Length - 1

@@ -13,10 +13,9 @@ Module ModuleIni
 
     Public Function GetIni(ByVal section As String, ByVal key As String, Optional ByVal lpDefault As String = "", Optional ByVal iniFilePath As String = "") As String
         Dim strResult As String
-        strResult = ""
         ' Pad to 256 characters so the API gets a writable buffer that holds at most 255
         ' characters plus the null.
-        strResult = LSet(strResult, 256)
+        strResult = LSet("", 256)
         GetPrivateProfileString(section, key, lpDefault, strResult, Len(strResult), iniFilePath)
         ' The API null-terminates the value, so keep only the text before the first null.
         GetIni = Left(strResult, InStr(strResult, vbNullChar) - 1)
@@ -30,13 +29,11 @@ Module ModuleIni
     End Function
 
     Public Function Boo_DirExist(ByVal Str_Path As String) As Boolean
-        Dim Boo_Result As Boolean = Directory.Exists(Str_Path)
-        Return Boo_Result
+        Return Directory.Exists(Str_Path)
     End Function
 
     Public Function Boo_FileExist(ByVal Str_File As String) As Boolean
-        Dim Boo_Result As Boolean = File.Exists(Str_File)
-        Return Boo_Result
+        Return File.Exists(Str_File)
     End Function
 
 End Module
