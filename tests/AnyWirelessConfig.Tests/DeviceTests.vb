@@ -1,5 +1,5 @@
 ''' <summary>
-''' The jobs that go through the HID link, with a device image that each test writes itself.
+''' What the main window does over the HID link, with a device image that each test writes itself.
 ''' </summary>
 Public Class DeviceTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The jobs of the main window that need no device.
+''' What the main window does with no device plugged in.
 ''' </summary>
 Public Class MainWindowTests
 
